@@ -97,7 +97,7 @@ Public Class frm_Haupt
     ''' Only stores values and raises bAktuelleWerteVorhanden; the labels are written in
     ''' WerteSchreiben_Tick.
     ''' </summary>
-    Private Sub PCD_Events_OnObjectExecuted(ByVal PartProg As PCDLRN.PartProgram, ByVal Cmmd As PCDLRN.Command)
+    Private Sub PCD_Events_OnObjectExecuted(ByVal PartProg As PCDLRN.PartProgram, ByVal Cmmd As PCDLRN.Command) Handles PCD_Events.OnObjectExecuted
         PCD_Cmd = Cmmd
 
         If PCD_Cmd.IsDimension = True Then
@@ -183,12 +183,12 @@ Public Class frm_Haupt
     ''' With PCDMIS_Gestartet set here, Timer_ProgrammGeoeffnet skips its branch, so it does not
     ''' update the title or window state.
     ''' </summary>
-    Private Sub PCD_Events_OnOpenPartProgram(ByVal PartProg As PCDLRN.PartProgram)
+    Private Sub PCD_Events_OnOpenPartProgram(ByVal PartProg As PCDLRN.PartProgram) Handles PCD_Events.OnOpenPartProgram
         PCD_Part = PartProg
         PCDMIS_Gestartet = True
     End Sub
 
-    Private Sub PCD_Events_OnClosePartProgram(ByVal PartProg As PCDLRN.PartProgram)
+    Private Sub PCD_Events_OnClosePartProgram(ByVal PartProg As PCDLRN.PartProgram) Handles PCD_Events.OnClosePartProgram
         PCD_Part = Nothing
         ' Timer_ProgrammGeoeffnet fetches PCD_Events again once a program is open.
         PCD_Events = Nothing
@@ -240,7 +240,7 @@ Public Class frm_Haupt
         End If
     End Sub
 
-    Private Sub PCD_Events_OnStartExecution(ByVal PartProg As PCDLRN.PartProgram)
+    Private Sub PCD_Events_OnStartExecution(ByVal PartProg As PCDLRN.PartProgram) Handles PCD_Events.OnStartExecution
         WerteSchreiben.Enabled = True
 
     End Sub
