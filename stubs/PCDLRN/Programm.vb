@@ -12,8 +12,11 @@ Module Programm
         Dim datei As String = Journal(Process.GetCurrentProcess().Id)
         Dim pruefer As New ApplicationObjectEvents
         File.WriteAllText(datei, "")
-        Dim zeile As String = Console.ReadLine()
-        Do Until zeile Is Nothing
+        Do
+            ' The prompt follows each line once it is journaled.
+            Console.Write("PCDLRN> ")
+            Dim zeile As String = Console.ReadLine()
+            If zeile Is Nothing Then Exit Do
             ' A line that the library could not execute is refused, not journaled.
             Try
                 pruefer.Ausfuehren(zeile.Trim())
@@ -21,7 +24,6 @@ Module Programm
             Catch ex As Exception
                 Console.WriteLine("? " & zeile)
             End Try
-            zeile = Console.ReadLine()
         Loop
     End Sub
 End Module
