@@ -29,7 +29,7 @@ Public Class Command
     Friend Shared Function Aus(ByVal worte() As String) As Command
         Dim befehl As New Command With {.IsDimension = True, .DimensionCommand = New DimensionCommand}
         If [Enum].IsDefined(GetType(OBTYPE), worte(0)) Then
-            befehl.Type = [Enum].Parse(GetType(OBTYPE), worte(0))
+            befehl.Type = CType([Enum].Parse(GetType(OBTYPE), worte(0)), OBTYPE)
         Else
             befehl.DimensionCommand.IsLocationAxis = True
             befehl.DimensionCommand.AxisLetter = worte(0)
