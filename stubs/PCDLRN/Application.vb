@@ -33,7 +33,7 @@ Public Class ApplicationObjectEvents
     Friend Offen As PartProgram
     Private journal As String
     Private gelesen As Integer
-    Private uhr As Timer
+    Private uhr As Timer ' held here, so that it keeps running
     ' Events reach the thread that attached (the viewer's form), in the order of the lines.
     Private ReadOnly kontext As SynchronizationContext = SynchronizationContext.Current
 
