@@ -66,7 +66,7 @@ Public Class frm_Haupt
     Private Sub Timer_ProgrammGeoeffnet_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer_ProgrammGeoeffnet.Tick
         If PCDMIS_Gestartet = False Then
             If PCDPART_Offen() = True Then
-                Me.Text = PCD_Part.PartName.ToString
+                Me.Text = PCD_Part.PartName
                 Me.WindowState = FormWindowState.Normal
                 PCDMIS_Gestartet = True
                 PCD_Part = PCD_App.ActivePartProgram
